@@ -264,7 +264,9 @@ Module BF1
 
 #Region "String Functions"
 
-    Public Declare Sub Sleep Lib "Kernel32" (ByVal dwMilliseconds As Integer)
+    Public Sub Sleep(ByVal dwMilliseconds As Integer)
+        System.Threading.Thread.Sleep(dwMilliseconds)
+    End Sub
 
 
     ''' <summary>

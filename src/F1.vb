@@ -363,7 +363,7 @@ Partial Friend Class F1
         Dim SVEchk As Boolean
 
         UserFile.Ftype = 1 'dialog type File open
-        UserFile.Params = "ZCwave - Open Wave File|6|*.csv|csv Files (*.csv)|*.csv|All Files (*.*)|*.*"
+        UserFile.Params = "ZCwave - Open Wave File|6|*.csv|csv Files (*.csv)|*.csv|All Files (*.*)|*.*|"
         UserFile.File = ""
         UserFile.Path = ReadPath
 
@@ -458,6 +458,12 @@ Partial Friend Class F1
 
             PortNo = PortNo + 1
         Next Port2Itm
+
+    End Sub
+    Private Sub MnBaudX_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles _
+                    MnBaud_0.Click, MnBaud_1.Click, MnBaud_2.Click, MnBaud_3.Click, MnBaud_4.Click
+
+        SetBaud(ComX, CType(Sender, System.Windows.Forms.ToolStripMenuItem).Text)
 
     End Sub
     Private Sub OverviewBox_Paint(ByVal sender As Object, ByVal PickUp As System.Windows.Forms.PaintEventArgs) Handles OverviewBox.Paint

@@ -24,7 +24,7 @@ Public Class F4
     '
     Private Sub F4_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         Me.Visible = False
-        Me.Invoke(New F1.InfoBox_Del(AddressOf ZCB1.F01.InfoBox_Doit), "***************  Modify Parameter Box closed  ***************")
+        Me.Invoke(New F1.InfoBox_Del(AddressOf ZCB1.F01.InfoBox_Set), "***************  Modify Parameter Box closed  ***************")
     End Sub
     '
     Private Sub F4_FormClosing(ByVal Sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing

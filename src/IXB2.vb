@@ -290,12 +290,12 @@ Public Module IXB2
                 If UsrAbort Then
                     Action_Comm(ComW, 321, False, 0)
                     Exit Sub
-                ElseIf Timer > 0.5 And Timer < ActDelay And Not ResFlag Then
+                ElseIf DateAndTime.Timer > 0.5 And DateAndTime.Timer < ActDelay And Not ResFlag Then
                     SendG1(ComW, 320)
                     Exit Sub
                 End If
                 ' Opens a fresh half-second window and allows up to 20 polls.
-                ActDelay = Timer + 0.5
+                ActDelay = DateAndTime.Timer + 0.5
                 ActCount = 20
                 Action_Comm(ComW, 321, ResFlag, 0)
                 Exit Sub
@@ -320,7 +320,7 @@ Public Module IXB2
                 If ResFlag Then
                     ' Polling continues while replies arrive inside the window. The first reply
                     ' after it ends the wait.
-                    If Timer > 0.5 And Timer < ActDelay Then ActCount = 1 Else ActCount = 0
+                    If DateAndTime.Timer > 0.5 And DateAndTime.Timer < ActDelay Then ActCount = 1 Else ActCount = 0
                     Action_Comm(ComW, 321, True, 0)
                 Else
                     SendG3(ComW, 321)
@@ -1130,7 +1130,7 @@ Public Module IXB2
         SendBoot(ComW, 81, cNone, 1, 320)
         ' Reset window: half a second plus 10 character times. Example: 9600 baud gives Snd.Delay
         ' 31 ms, so 0.81 s.
-        ActDelay = Timer + 0.5 + Mn_Vfy * Snd.Delay / 1000
+        ActDelay = DateAndTime.Timer + 0.5 + Mn_Vfy * Snd.Delay / 1000
 
     End Sub
 
@@ -1174,11 +1174,8 @@ Public Module IXB2
                     .BreakState = False
                     .DataBits = 8
                     .Handshake = IO.Ports.Handshake.None
-                    .DiscardNull = False
                     .DtrEnable = True
                     .Parity = IO.Ports.Parity.None
-                    .ParityReplace = 0
-                    .ReceivedBytesThreshold = 1
                     .RtsEnable = True
                 End With
 

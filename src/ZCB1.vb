@@ -26,6 +26,7 @@ Module ZCB1
     Private ActQput As Integer
     Private AddrMax As Integer
     Public AnimSpeed As Integer
+    Public AutoVsDl As Boolean
     Public Chigh As Integer
     Public Cwide As Integer
     Public CurFile As String
@@ -60,8 +61,6 @@ Module ZCB1
     Public SavePath As String
     Public SaveListPtr As Integer
     Public UP1 As ParseINI
-
-    Private Declare Sub Sleep Lib "Kernel32" (ByVal dwMilliseconds As Integer)
 
     Private ActQueue(15) As String
     Public ConvertTemp(255) As Integer
@@ -442,6 +441,11 @@ End Function
 
 Public Sub Alt_Send(ByRef Cmd() As Byte, ByVal Retry As Integer, ByVal nStep As Integer)
 End Sub
+
+Public Enum CtlBut
+    UsrPrvWave = 1
+    UsrNxtWave = 2
+End Enum
 
 Public Sub Ctl_Buttons(ByVal Index As Integer)
     F01.MnFile_4.Checked = False
@@ -1042,7 +1046,7 @@ Public Sub WriteLog()
     Ss1 = """" & StatDat(1) & ""","
     Ss1 &= """" & DevModelS & """,""" 
     For D1 = 6 To 21
-        Ss1 &= ZCB1.Hex8(DevData(D1)) & "|"
+        Ss1 &= BF1.Hex8(DevData(D1)) & "|"
     Next
     FN2.WriteLine(Ss1 & """")
     FN2.Close()
