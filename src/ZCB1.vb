@@ -442,10 +442,10 @@ End Function
 Public Sub Alt_Send(ByRef Cmd() As Byte, ByVal Retry As Integer, ByVal nStep As Integer)
 End Sub
 
-Public Enum CtlBut
-    UsrPrvWave = 1
-    UsrNxtWave = 2
-End Enum
+Public Class CtlBut
+    Public Const UsrPrvWave As Integer = 1
+    Public Const UsrNxtWave As Integer = 2
+End Class
 
 Public Sub Ctl_Buttons(ByVal Index As Integer)
     F01.MnFile_4.Checked = False
