@@ -28,7 +28,7 @@ Friend Class Line
         Assert.True(Wait(Function() Near.BytesToRead = Frame.Length, 5, False))
         Return OnUI(Function()
                         InfoMsg("waiting")
-                        Snd.Action = 299 : Snd.RecLen = 6 : Snd.RecPtr = 0 : Snd.Retry = 0
+                        Snd.Action = 299 : Snd.RecLen = 6 : Snd.RecPtr = 0 : Snd.Retry = 0 : Snd.AltPak = False
                         Serial_Receive(Near)
                         Dim Result As String = If(Snd.Action > 0, "waiting", If(ZCB1.F01.InfoBoxZC.Visible, "timed out", "taken"))
                         Snd.Action = 0 : Snd.RecLen = 6 : Snd.RecPtr = 0
