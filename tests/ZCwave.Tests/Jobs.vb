@@ -175,15 +175,17 @@ Partial Public Class ZCwaveTests
     <Fact>
     Public Sub Job11_ControlInfo_ReadsRevisionTemperatureAndVoltage()
         Dim F As F1 = Started()
-        OnUI(Sub() F.MnHelp_2.PerformClick())
+        OnUI(Sub()
+                 F03.Visible = False
+                 F.MnHelp_2.PerformClick()
+             End Sub)
         Assert.True(Wait(Function() F03.Visible And Not SendBusy(), 10))
         Assert.Equal({"", "12.05", "35c  (0x64)", "120vAC"}, OnUI(Function() {F03.DevData_0.Text, F03.DevData_3.Text, F03.DevData_4.Text, F03.DevData_5.Text}))
         Assert.True(OnUI(Function() F03.DevCmd_2.Visible And Not F03.DevCmd_0.Visible))
-        OnUI(Sub()
-                 F03.DevData_4.Text = ""
-                 F03.DevCmd_2.PerformClick()
-             End Sub)
-        Assert.True(Wait(Function() F03.DevData_4.Text = "35c  (0x64)" And Not SendBusy(), 10))
+        OnUI(Sub() F03.DevData_4.Text = "")
+        Raise(F03.DevCmd_2, "OnClick", EventArgs.Empty)
+        Assert.True(Wait(Function() F03.DevData_4.Text <> "" And Not SendBusy(), 10), OnUI(Function() F.InfoBoxZC.Text))
+        Assert.Equal("35c  (0x64)", OnUI(Function() F03.DevData_4.Text))
     End Sub
 
     <Fact>

@@ -11,6 +11,7 @@ Friend Class Line
 
     Public Sub New()
         Dim N As String = IO.Path.Combine(Dir, "ttyNear"), F As String = IO.Path.Combine(Dir, "ttyFar")
+        IO.File.Delete(N) : IO.File.Delete(F)
         Bridge = Process.Start("socat", String.Format("pty,raw,echo=0,link={0} pty,raw,echo=0,link={1}", N, F))
         Assert.True(Wait(Function() IO.File.Exists(N) And IO.File.Exists(F), 5, False))
         Near = New IO.Ports.SerialPort(N)
