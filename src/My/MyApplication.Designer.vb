@@ -15,5 +15,13 @@ Namespace My
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.ZCwave.F1
         End Sub
+
+        ' Compatible text rendering on: under Mono, an AutoSize label with a border (F1's
+        ' message box) is sized too short for its text without it, and its text is not drawn.
+        Protected Shared Shadows ReadOnly Property UseCompatibleTextRendering() As Boolean
+            Get
+                Return True
+            End Get
+        End Property
     End Class
 End Namespace
