@@ -108,14 +108,15 @@ Module BF1
     End Function
 
     ''' <summary>
-    ''' Must run before any field parsing, because OpenFN leaves InpPos at 0. At end of file it
-    ''' returns False, sets InpStr to Nothing and still advances LineNum.
+    ''' Must run before any field parsing, because OpenFN leaves InpPos at 0. At end of file, or once
+    ''' ErrorExit has closed the reader, it returns False, sets InpStr to Nothing and still advances
+    ''' LineNum.
     ''' </summary>
     Public Function LineGet(ByRef P1 As ParseINI) As Boolean
         'read file until new line is present
         P1.LineNum = P1.LineNum + 1
         P1.InpPos = 1
-        P1.InpStr = P1.FN.ReadLine
+        P1.InpStr = If(P1.FN.BaseStream Is Nothing, Nothing, P1.FN.ReadLine)
         Return P1.InpStr IsNot Nothing
     End Function
 
@@ -156,8 +157,9 @@ Module BF1
             S1 = LineStr(P1)
         End If
 
-        ' And 95 clears the lowercase bit, so "b" and "h" also count as radix letters.
-        I1 = Asc(S1) And 95
+        ' And 95 clears the lowercase bit, so "b" and "h" also count as radix letters. The space
+        ' added lets an empty field read as 0.
+        I1 = Asc(S1 & SP1) And 95
         If I1 = AscW("B"c) Or I1 = AscW("H"c) Then
             I3 = InStr(S1 & COMMA, COMMA) - 2
             If I1 = AscW("B"c) Then
@@ -213,8 +215,8 @@ Module BF1
             'gotta close the quotes
             I2 = CInt(InStr(I1, P1.InpStr, DQ) - I1)
         End If
-        ' A missing closing quote leaves I2 negative.
-        If I2 < 0 Then ErrorExit(P1)
+        ' A missing closing quote leaves I2 negative: the error is shown and the field is empty.
+        If I2 < 0 Then ErrorExit(P1) : Return xNULL
         Z4 = Mid(P1.InpStr, I1, I2)
         ' InpPos now sits on the closing quote or comma. LineVal is called only to step past the
         ' next comma, and its number is discarded.
@@ -352,7 +354,7 @@ Module BF1
         Xopen = New OpenFileDialog
         Xsave = New SaveFileDialog
         Xok = True
-        If A1.Ftype < fbSAVE Then
+        If A1.Ftype <= fbSAVE Then
             ' Errors from an empty or malformed A1.File are ignored, and the dialog then opens
             ' with no preset name.
             Try
@@ -410,8 +412,8 @@ Module BF1
                     Xok = False
                 End Try
             Case fbSAVE
-                I1 = InStr(B1, "Open")
-                If I1 > 0 Then Mid(B1, I1, 4) = "Save"
+                I2 = InStr(B1, "Open")
+                If I2 > 0 Then Mid(B1, I2, 4) = "Save"
                 With Xsave
                     .AddExtension = True
                     .AutoUpgradeEnabled = False

@@ -199,6 +199,7 @@ Partial Friend Class F1
         PicBox = CType(sender, PictureBox)
 
         If (GotData = False) Then
+            Pen.Dispose()
             Exit Sub
         End If
 
@@ -282,6 +283,7 @@ Partial Friend Class F1
         PicBox = CType(sender, PictureBox)
 
         If (GotData = False) Then
+            Pen.Dispose()
             Exit Sub
         End If
 
@@ -385,7 +387,7 @@ Partial Friend Class F1
             Wave_Read()
 
         Catch excpt As System.Exception
-
+            MessageBox.Show("Cannot read file from disk. Original error: " & excpt.Message)
         End Try
 
     End Sub
@@ -495,6 +497,7 @@ Partial Friend Class F1
 
         PicBox = CType(sender, PictureBox)
         If (GotData = False) Then
+            Pen.Dispose()
             Exit Sub
         End If
 

@@ -690,7 +690,7 @@ Public Module IXB2
                                     ' characters and one more. Any further line-end character is
                                     ' passed over by the next single-character read.
                                     cLen = cLen * 2 + 3
-                                    If UPS.FS.Read(CRC_Out, 1, cLen) = cLen _
+                                    If UPS.FS.Read(New Byte(cLen) {}, 1, cLen) = cLen _
                                         Then UPS.FP = UPS.FP + cLen Else UPS.FE = True
                                 End If
                             Case 1 : : :      ' End Of File
@@ -1238,7 +1238,8 @@ Public Module IXB2
         ElseIf ComW.IsOpen Then
             vCount = 0
             Try
-                While ComW.BytesToRead > 0
+                ' Bytes past the 256 that CRC_In holds wait for the next call.
+                While ComW.BytesToRead > 0 And vCount < 256
                     vCount = vCount + 1
                     CRC_In(vCount) = ComW.ReadByte()
                 End While

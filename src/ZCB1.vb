@@ -346,7 +346,7 @@ Select Case cStep
         If ResFlag Then
             WriteLog()
             UPS.SS = "Device Parameter update successful"
-        Else : Ss1 = ZCB1.RERR1
+        Else : UPS.SS = ZCB1.RERR1
         End If
         Action_True(ComW, 297)
     Case 269
@@ -670,8 +670,9 @@ Public Sub LoadArrays(ByRef Fx As Form, ByRef ComW As SerialPort)
                         F3_Pos.AH = LineVal(UPI) : F3_Pos.AL = LineVal(UPI)
                     Case Else
                         ' An unrecognised line makes WriteCFG rewrite the file from current
-                        ' settings, and reading restarts from its first line.
-                        UPI.FN.Close() : WriteCFG() : UPI = OpenFN(FN1)
+                        ' settings, and reading restarts from its first line. WriteCFG leaves a
+                        ' read-only file as it is, so there the line is passed over.
+                        If (GetAttr(FN1) And FileAttribute.ReadOnly) = 0 Then UPI.FN.Close() : WriteCFG() : UPI = OpenFN(FN1)
                 End Select
             Loop
             If UPI.FN IsNot Nothing Then UPI.FN.Close()
@@ -765,7 +766,7 @@ Public Sub ScanPorts()
     D1 = 1
     For Each MI In F01.MnPort.DropDownItems
         S1 = UCase(MI.Text)
-        If InStr(Dtx, S1) > 0 Then
+        If InStr(Dtx, S1 & "|") > 0 Then
             MI.Enabled = True
             ' The port number is the text after "COM", e.g. "COM3" gives 3.
             If FirstPort = 0 Then FirstPort = CInt(Val(Mid(S1, 4)))

@@ -21,6 +21,18 @@ Partial Public Class ZCwaveTests
         Assert.Equal(Color.Lime, OnUI(Function() F.MnScon_P.BackColor))
         Assert.Equal(Color.Lime, OnUI(Function() F.MnScon_C.BackColor))
         Assert.True(OnUI(Function() F.MnPort_2.Checked And F.MnBaud_4.Checked And F.ComX.IsOpen))
+        ' A read-only settings file with an unknown line is left as it is, and the start still ends.
+        Dim Path As String = IO.Path.Combine(Dir, "ZCwave.ini"), Done As Boolean = False
+        IO.File.WriteAllText(Path, "BOGUS" & vbTab & "= 1" & vbCrLf)
+        IO.File.SetAttributes(Path, IO.FileAttributes.ReadOnly)
+        F.BeginInvoke(New Action(Sub()
+                                     LoadArrays(F, F.ComX)
+                                     Done = True
+                                 End Sub))
+        Assert.True(Wait(Function() Done, 20, False))
+        IO.File.SetAttributes(Path, IO.FileAttributes.Normal)
+        Assert.Equal("BOGUS" & vbTab & "= 1" & vbCrLf, IO.File.ReadAllText(Path))
+        Assert.True(Wait(Function() F.CtlBut_0.Enabled And StatLbl(0) <> "" And Not SendBusy(), 20))
     End Sub
 
     <Fact>
@@ -164,6 +176,9 @@ Partial Public Class ZCwaveTests
         Assert.True(Wait(Function() F.InfoBoxZC.Text.Contains("Device Parameter update successful"), 15))
         Assert.Equal("""00012345"",""20310500"",""01|2C|00|C8|00|00|E0|FF|60|00|00|00|29|00|00|00|""",
                      IO.File.ReadAllLines(IO.Path.Combine(Dir, "ZCwave.dat")).Last())
+        ' A failing last write, that of the model block, is shown as a failure.
+        OnUI(Sub() Action_Main(F.ComX, 224, False))
+        Assert.Equal(RERR1, OnUI(Function() F.InfoBoxZC.Text.Trim()))
         ' Read back from the controller.
         OnUI(Sub() Array.Clear(DevData, 6, 16))
         OnUI(Sub() F.MnFile_1.PerformClick())

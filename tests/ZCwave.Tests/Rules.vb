@@ -23,6 +23,8 @@ Partial Public Class ZCwaveTests
             Assert.Equal(New Byte() {0, &HE0, 0, &H30}, RecBin.Skip(4).Take(4).ToArray())
             Assert.Equal("waiting", L.Reply(&H1D, &HFF, &H62, 4, 0, &HE0, 0, &H30, &H77, &HF2))
             Assert.Equal("timed out", L.Reply(&H1D, &HFF, &H12, 4, 0, &HE0, 0, &H30, &H7C, &HC1))
+            ' More bytes than one call reads: the reply at their head is still taken.
+            Assert.Equal("taken", L.Reply(New Byte() {&H1D, &HFF, &H62, 4, 0, &HE0, 0, &H30, &H77, &HF1}.Concat(New Byte(289) {}).ToArray()))
         End Using
     End Sub
 
@@ -67,6 +69,10 @@ Partial Public Class ZCwaveTests
         DataCenter = CInt(Keep(0)) : DataScale = Keep(1) : DataOffset = CInt(Keep(2))
     End Sub
 
+    ''' <summary>
+    ''' Also: empty hex fields read as 0, and a quote with no end is reported (ErrorExit's box, shut
+    ''' here) and read as empty, after which the reader that ErrorExit closed reads as the file's end.
+    ''' </summary>
     <Fact>
     Public Sub Rule_Parsers_ReadQuotedPlainHexAndRadixFields()
         Dim P As ParseINI
@@ -78,5 +84,24 @@ Partial Public Class ZCwaveTests
         Assert.Equal(6703, LineHex(P))
         Assert.Equal("x", LineStr(P))
         Assert.Equal(-9999, LineHex(P))
+        P.InpStr = ",," : P.InpPos = 1
+        Assert.Equal(0, GetHex(P))
+        P = OpenFN(IO.Path.Combine(Dir, "ZCwave.ini"))
+        P.InpStr = DQ & "pole 7" : P.InpPos = 1
+        Dim Field As String = Nothing, More As Boolean = True, Box As Form = Nothing
+        Dim T As New Threading.Thread(Sub()
+                                          Field = LineStr(P)
+                                          More = LineGet(P)
+                                      End Sub)
+        T.SetApartmentState(Threading.ApartmentState.STA)
+        T.Start()
+        Assert.True(Wait(Function()
+                             Box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+                             Return Box IsNot Nothing
+                         End Function, 10, False))
+        Box.Invoke(New Action(AddressOf Box.Close))
+        Assert.True(T.Join(10000))
+        Assert.Equal("", Field)
+        Assert.False(More)
     End Sub
 End Class
