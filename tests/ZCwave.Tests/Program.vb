@@ -75,11 +75,7 @@ Friend Class Program
     ''' </summary>
     Public Shared Sub OpenWith(Item As ToolStripMenuItem, File As String)
         ZCB1.F01.BeginInvoke(New Action(Sub() Item.PerformClick()))
-        Dim Dialog As Form = Nothing
-        Assert.True(Wait(Function()
-                             Dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
-                             Return Dialog IsNot Nothing
-                         End Function, 10))
+        Dim Dialog As Form = Modal()
         OnUI(Sub()
                  Dim All As New List(Of Control) From {Dialog}
                  For I As Integer = 0 To Integer.MaxValue
@@ -90,6 +86,18 @@ Friend Class Program
                  All.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
              End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Waits for a modal form (a file dialog or a message box), on whichever thread it runs.
+    ''' </summary>
+    Public Shared Function Modal() As Form
+        Dim Dialog As Form = Nothing
+        Assert.True(Wait(Function()
+                             Dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+                             Return Dialog IsNot Nothing
+                         End Function, 10, False))
+        Return Dialog
+    End Function
 
     Public Shared Sub LeftClick(B As Button)
         Raise(B, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))

@@ -88,17 +88,14 @@ Partial Public Class ZCwaveTests
         Assert.Equal(0, GetHex(P))
         P = OpenFN(IO.Path.Combine(Dir, "ZCwave.ini"))
         P.InpStr = DQ & "pole 7" : P.InpPos = 1
-        Dim Field As String = Nothing, More As Boolean = True, Box As Form = Nothing
+        Dim Field As String = Nothing, More As Boolean = True
         Dim T As New Threading.Thread(Sub()
                                           Field = LineStr(P)
                                           More = LineGet(P)
                                       End Sub)
         T.SetApartmentState(Threading.ApartmentState.STA)
         T.Start()
-        Assert.True(Wait(Function()
-                             Box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
-                             Return Box IsNot Nothing
-                         End Function, 10, False))
+        Dim Box As Form = Modal()
         Box.Invoke(New Action(AddressOf Box.Close))
         Assert.True(T.Join(10000))
         Assert.Equal("", Field)
