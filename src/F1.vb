@@ -101,9 +101,9 @@ Partial Friend Class F1
                 Tmr_Act.Enabled = False
                 Tmr_Act.Interval = 2000
                 Tmr_Act.Enabled = True
-            Case 1 '* Show previous data
+            Case CtlBut.UsrPrvWave '* Show previous data
                 CtlBut_1.Focus()
-            Case 2 '* Show next data
+            Case CtlBut.UsrNxtWave '* Show next data
                 CtlBut_2.Focus()
         End Select
         Ctl_Buttons(L1)
@@ -114,9 +114,9 @@ Partial Friend Class F1
         Dim Btnum As Integer
         Dim BIdx As Integer
 
-        ' e.Button holds MouseButtons flags. Left is &H100000 (1048576), so Btnum is 1 only for a
-        ' left-button release; right (2097152) gives 2 and is ignored.
-        Btnum = (e.Button \ 1048576)
+        ' e.Button holds MouseButtons flags, so Btnum is 1 only for a left-button release; right
+        ' gives 2 and is ignored.
+        Btnum = (e.Button \ MouseButtons.Left)
         ' Button Tags run "1" to "5", so BIdx is 0 to 4, the same index CtlBut_Go passes to
         ' Ctl_Buttons.
         BIdx = CInt(CType(Sender, System.Windows.Forms.Button).Tag) - 1
@@ -224,7 +224,7 @@ Partial Friend Class F1
             If (Cntr = 4) Then
                 Pen.Color = Color.White
             Else
-                Pen.Color = Color.FromArgb(-8355712)
+                Pen.Color = Color.FromArgb(GrayDk)
             End If
             X1 = CInt(H2)
             Y1 = CInt(Y2)
@@ -298,7 +298,7 @@ Partial Friend Class F1
         H1 = GH / (8)
         H2 = 0
         Y2 = 0
-        Pen.Color = Color.FromArgb(-8355712)
+        Pen.Color = Color.FromArgb(GrayDk)
         Pen.Width = 1
 
         For Cntr = 0 To 11
@@ -604,17 +604,17 @@ Partial Friend Class F1
 
         ' Comparing first means BackColorChanged, and the repaint it triggers, happen only on a
         ' real colour change.
-        If (MnScon_P.BackColor <> ActValue(0).Acolor) Then
-            MnScon_P.BackColor = ActValue(0).Acolor
+        If (MnScon_P.BackColor <> ActValue(AI_P).Acolor) Then
+            MnScon_P.BackColor = ActValue(AI_P).Acolor
         End If
-        If (MnScon_C.BackColor <> ActValue(1).Acolor) Then
-            MnScon_C.BackColor = ActValue(1).Acolor
+        If (MnScon_C.BackColor <> ActValue(AI_C).Acolor) Then
+            MnScon_C.BackColor = ActValue(AI_C).Acolor
         End If
-        If (MnScon_S.BackColor <> ActValue(2).Acolor) Then
-            MnScon_S.BackColor = ActValue(2).Acolor
+        If (MnScon_S.BackColor <> ActValue(AI_S).Acolor) Then
+            MnScon_S.BackColor = ActValue(AI_S).Acolor
         End If
-        If (MnScon_R.BackColor <> ActValue(3).Acolor) Then
-            MnScon_R.BackColor = ActValue(3).Acolor
+        If (MnScon_R.BackColor <> ActValue(AI_R).Acolor) Then
+            MnScon_R.BackColor = ActValue(AI_R).Acolor
         End If
 
     End Sub
@@ -630,10 +630,10 @@ Partial Friend Class F1
             ' previous or next dataset. Returning True swallows the key.
             Select Case keyData
                 Case Keys.Up
-                    Ctl_Buttons(1)
+                    Ctl_Buttons(CtlBut.UsrPrvWave)
                     Return True
                 Case Keys.Down
-                    Ctl_Buttons(2)
+                    Ctl_Buttons(CtlBut.UsrNxtWave)
                     Return True
             End Select
         End If

@@ -301,8 +301,8 @@ Public Module IXB2
                 Exit Sub
 
             Case 321 : : :
-                ' An ErrorCount above 10 (the value of Mn_Vfy) ends the polling.
-                If UsrAbort Or ErrorCount > Mn_Vfy Then ActCount = 0
+                ' An ErrorCount above 10 ends the polling.
+                If UsrAbort Or ErrorCount > 10 Then ActCount = 0
                 If ActCount > 0 Then
                     ActCount = ActCount - 1
                     ZCB1.InfoMsg(Reset_Text)
@@ -506,7 +506,7 @@ Public Module IXB2
                         S1 = "The Bootstrap contains minor changes. Should I continue?"
                         S1 = S1 & "   " & Str(UPS.EC)
                         cChr = MsgBox(S1, vbExclamation Or vbYesNo Or vbDefaultButton2 Or vbSystemModal Or _
-                                vbMsgBoxSetForeground, "ZeroClose Waveform Display")
+                                vbMsgBoxSetForeground, MTITLE)
                         UpStat = "Cancelled"
                         If cChr = vbNo Then
                             Act_UpLoad_Kill(ComW)
@@ -527,7 +527,7 @@ Public Module IXB2
                 If UPS.EC = 0 And UPS.FC Then
                     S1 = "Should I program the Serial Number?"
                     cChr = MsgBox(S1, vbQuestion Or vbYesNo Or vbSystemModal Or vbExclamation Or _
-                                vbDefaultButton2 Or vbMsgBoxSetForeground, "ZeroClose Waveform Display")
+                                vbDefaultButton2 Or vbMsgBoxSetForeground, MTITLE)
                     UPS.FC = cChr = vbYes
 
                 End If
@@ -597,7 +597,7 @@ Public Module IXB2
                 If RecBin(6) <> 0 And Not VC And Not FlashClr Then
                     S1 = "Should I program the entire Part?"
                     cChr = MsgBox(S1, vbQuestion Or vbYesNo Or vbSystemModal Or vbExclamation Or _
-                                vbDefaultButton2 Or vbMsgBoxSetForeground, "ZeroClose Waveform Display")
+                                vbDefaultButton2 Or vbMsgBoxSetForeground, MTITLE)
                     If cChr = vbYes Then VC = True
                 End If
                 ' PA makes step 366 send every ROM record, even one that matches the Flash cache.
@@ -642,9 +642,9 @@ Public Module IXB2
                                 If CT2 Or UPS.FC Then  ' Can Write the data to Rom
                                     ' Without PA, a record inside ROM is sent only if some byte
                                     ' differs from the Flash cache. Records outside ROM are always
-                                    ' handled. Opts(6) is Opts(Mn_PgmA).
+                                    ' handled.
                                     VC = UPS.PA Or Not UPS.FC
-                                    If Opts(6) And Not VC Then VC = True
+                                    If Opts(Mn_PgmA) And Not VC Then VC = True
                                     ' CRC_Out has 64 entries, so a data record may carry at most
                                     ' 58 bytes.
                                     CRC_Out(0) = cLen + 5 : CRC_Out(1) = cLen
@@ -773,19 +773,19 @@ Public Module IXB2
                 ' checksum error, modulo 256. Example: stored 64 and reported 5 give 59.
                 AB = (UPS.VL + RecBin(9)) And 255
                 UPS.VL = AB
-                ' Opts(7) is Opts(Mn_AutoC), which fixes the checksum without asking. 6 and 7 are
-                ' the MsgBox Yes and No results. Without the verbose option, the fix is declined.
-                If Opts(7) Then
-                    AE = 6
+                ' Mn_AutoC fixes the checksum without asking. Without the verbose option, the fix is
+                ' declined.
+                If Opts(Mn_AutoC) Then
+                    AE = vbYes
                 ElseIf Opts(Mn_Verb) Then
                     S1 = "Checksum = " & Hex8(AB) & vbCrLf & "Should I fix it?"
                     AE = MsgBox(S1, vbQuestion Or vbYesNo Or vbSystemModal Or vbExclamation Or _
-                               vbDefaultButton2 Or vbMsgBoxSetForeground, "ZeroClose Waveform Display")
+                               vbDefaultButton2 Or vbMsgBoxSetForeground, MTITLE)
                 Else
-                    AE = 7
+                    AE = vbNo
                 End If
 
-                If AE = 6 Then
+                If AE = vbYes Then
                     S1 = "Updating Checksum"
                     ZCB1.InfoMsg(S1)
                     UPS.SS = S1
@@ -1130,7 +1130,7 @@ Public Module IXB2
         SendBoot(ComW, 81, cNone, 1, 320)
         ' Reset window: half a second plus 10 character times. Example: 9600 baud gives Snd.Delay
         ' 31 ms, so 0.81 s.
-        ActDelay = DateAndTime.Timer + 0.5 + Mn_Vfy * Snd.Delay / 1000
+        ActDelay = DateAndTime.Timer + 0.5 + 10 * Snd.Delay / 1000
 
     End Sub
 
@@ -1399,15 +1399,14 @@ Public Module IXB2
     End Sub
 
     ''' <summary>
-    ''' Mn_Lind (12) is used as the tick count before the link light turns red. The send and receive
-    ''' lights go gray after 3 ticks.
+    ''' The link light turns red after 12 ticks. The send and receive lights go gray after 3 ticks.
     ''' </summary>
     Public Sub ShowCommTick()
 
         Dim AV As Integer = ActValue(AI_C).Adelay + 1
         If CurMode = M_TTY Then AV = 0
         ActValue(AI_C).Adelay = AV
-        If AV = Mn_Lind Then ActValue(AI_C).Acolor = Color.Red
+        If AV = 12 Then ActValue(AI_C).Acolor = Color.Red
 
         AV = ActValue(AI_S).Adelay + 1
         ActValue(AI_S).Adelay = AV

@@ -299,7 +299,7 @@ Select Case cStep
             InfoMsg("Fetching Model#")
             SendD6(ComW, 4, BOTEEP, 128, 212)
         Else
-            ActValue(1).Acolor = Color.Red
+            ActValue(AI_C).Acolor = Color.Red
             ShowActivity()
             InfoMsg(RERR1)
             Action_False(ComW, EEP_Next)
@@ -461,11 +461,11 @@ Public Sub Ctl_Buttons(ByVal Index As Integer)
             ActionQueue("g")
 
             '-----------------|  Reading files
-        Case 1
+        Case CtlBut.UsrPrvWave
             ' Indexes 1 and 2 step back and forward through SaveList, stopping at either end.
             If SaveListPtr > 0 Then SaveListPtr -= 1
             Wave_Read()
-        Case 2
+        Case CtlBut.UsrNxtWave
             If SaveListPtr < SaveList.Count - 1 Then SaveListPtr += 1
             Wave_Read()
         Case Else
@@ -589,7 +589,7 @@ Public Sub LoadArrays(ByRef Fx As Form, ByRef ComW As SerialPort)
         ShowBusy(True)
         F01.Show()
         With F01
-            .Text = "ZeroClose Waveform Display  rev " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & Format(My.Application.Info.Version.Revision, "00")
+            .Text = MTITLE & "  rev " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & Format(My.Application.Info.Version.Revision, "00")
             .SetBounds(Screen.PrimaryScreen.Bounds.Width - F01.Width, 0, 0, 0, BoundsSpecified.Location)
         End With
         F3.Visible = True : F4.Visible = True
