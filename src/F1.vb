@@ -175,10 +175,10 @@ Partial Friend Class F1
         End If
 
     End Sub
-    Private Sub GraphBoxZC_Paint(ByVal sender As Object, ByVal PickUp As System.Windows.Forms.PaintEventArgs) Handles _
+    Private Sub GraphBoxZC_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles _
         GraphBoxZC_0.Paint, GraphBoxZC_1.Paint, GraphBoxZC_2.Paint
 
-        Dim GrandPa As System.Drawing.Graphics
+        Dim Gfx As System.Drawing.Graphics
         Dim Pen As System.Drawing.Pen = New Pen(Color.White)
         Dim GZidx As Integer
         Dim X1 As Integer
@@ -203,7 +203,7 @@ Partial Friend Class F1
             Exit Sub
         End If
 
-        GrandPa = PickUp.Graphics
+        Gfx = e.Graphics
 
         ' GraphHigh is taken from whichever box paints first and then used for all boxes. This
         ' holds only while every graph box has the same height.
@@ -228,8 +228,8 @@ Partial Friend Class F1
             End If
             X1 = CInt(H2)
             Y1 = CInt(Y2)
-            GrandPa.DrawLine(Pen, 0, Y1, GW, Y1)
-            GrandPa.DrawLine(Pen, X1, 0, X1, GH)
+            Gfx.DrawLine(Pen, 0, Y1, GW, Y1)
+            Gfx.DrawLine(Pen, X1, 0, X1, GH)
             H2 = H2 + W1
             Y2 = Y2 + H1
         Next Cntr
@@ -249,18 +249,18 @@ Partial Friend Class F1
             H2 = H2 + W1
             X2 = CInt(H2)
             Y2 = DataG1(GZidx, Cntr)
-            GrandPa.DrawLine(Pen, X1, Y1, X2, Y2)
+            Gfx.DrawLine(Pen, X1, Y1, X2, Y2)
             X1 = X2
             Y1 = Y2
         Next Cntr
         Pen.Dispose()
-        GrandPa = Nothing
+        Gfx = Nothing
 
     End Sub
-    Private Sub GraphBoxPW_Paint(ByVal sender As Object, ByVal PickUp As System.Windows.Forms.PaintEventArgs) Handles _
+    Private Sub GraphBoxPW_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles _
         GraphBoxPW_0.Paint, GraphBoxPW_1.Paint, GraphBoxPW_2.Paint
 
-        Dim GrandPa As System.Drawing.Graphics
+        Dim Gfx As System.Drawing.Graphics
         Dim Pen As System.Drawing.Pen = New Pen(Color.White)
         Dim GZidx As Integer
         Dim X1 As Integer
@@ -287,7 +287,7 @@ Partial Friend Class F1
             Exit Sub
         End If
 
-        GrandPa = PickUp.Graphics
+        Gfx = e.Graphics
         If (GraphHigh = 0) Then
             GraphHigh = PicBox.ClientRectangle.Height
         End If
@@ -303,7 +303,7 @@ Partial Friend Class F1
 
         For Cntr = 0 To 11
             X1 = CInt(H2)
-            GrandPa.DrawLine(Pen, X1, 0, X1, GH)
+            Gfx.DrawLine(Pen, X1, 0, X1, GH)
             H2 = H2 + W1
             ' Column 6 of 12 and row 4 of 8 are kept and redrawn in white at width 2 after the
             ' grey grid.
@@ -313,7 +313,7 @@ Partial Friend Class F1
         Next Cntr
         For Cntr = 0 To 7
             Y1 = CInt(Y2)
-            GrandPa.DrawLine(Pen, 0, Y1, GW, Y1)
+            Gfx.DrawLine(Pen, 0, Y1, GW, Y1)
             Y2 = Y2 + H1
             If (Cntr = 4) Then
                 LastY = Y1
@@ -323,8 +323,8 @@ Partial Friend Class F1
         Pen.Color = Color.White
         Pen.Width = 2
 
-        GrandPa.DrawLine(Pen, LastX, 0, LastX, GH)
-        GrandPa.DrawLine(Pen, 0, LastY, GW, LastY)
+        Gfx.DrawLine(Pen, LastX, 0, LastX, GH)
+        Gfx.DrawLine(Pen, 0, LastY, GW, LastY)
 
         ' 381 samples, indices 0 to 380, each GW/381 pixels apart.
         W1 = GW / 381
@@ -340,13 +340,13 @@ Partial Friend Class F1
             H2 = H2 + W1
             X2 = CInt(H2)
             Y2 = DataG2(GZidx, Cntr)
-            GrandPa.DrawLine(Pen, X1, Y1, X2, Y2)
+            Gfx.DrawLine(Pen, X1, Y1, X2, Y2)
             X1 = X2
             Y1 = Y2
         Next Cntr
 
         Pen.Dispose()
-        GrandPa = Nothing
+        Gfx = Nothing
 
     End Sub
     Public Sub InfoBox_Set(ByRef S1 As String)
@@ -444,17 +444,17 @@ Partial Friend Class F1
                     MnPort_12.Click, MnPort_13.Click, MnPort_14.Click, MnPort_15.Click
 
         Dim Port2Itm As System.Windows.Forms.ToolStripMenuItem
-        Dim CurPort As String
+        Dim ItemText As String
         Dim PortNo As Integer
 
         ' PortNo is the 1-based position of the item in the drop-down. The loop does not stop at a
         ' match, so items with duplicate text each call SetPort.
         PortNo = 1
-        CurPort = CType(Sender, System.Windows.Forms.ToolStripMenuItem).Text
+        ItemText = CType(Sender, System.Windows.Forms.ToolStripMenuItem).Text
 
         For Each Port2Itm In MnPort.DropDownItems
 
-            If (Port2Itm.Text = CurPort) Then
+            If (Port2Itm.Text = ItemText) Then
                 SetPort(ComX, PortNo)
             End If
 
@@ -468,9 +468,9 @@ Partial Friend Class F1
         SetBaud(ComX, CType(Sender, System.Windows.Forms.ToolStripMenuItem).Text)
 
     End Sub
-    Private Sub OverviewBox_Paint(ByVal sender As Object, ByVal PickUp As System.Windows.Forms.PaintEventArgs) Handles OverviewBox.Paint
+    Private Sub OverviewBox_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles OverviewBox.Paint
 
-        Dim GrandPa As System.Drawing.Graphics
+        Dim Gfx As System.Drawing.Graphics
         Dim Pen As System.Drawing.Pen = New Pen(Color.White)
         Dim Cntr As Integer
         Dim Cntr2 As Integer
@@ -501,7 +501,7 @@ Partial Friend Class F1
             Exit Sub
         End If
 
-        GrandPa = PickUp.Graphics
+        Gfx = e.Graphics
         If (GraphHigh = 0) Then
             GraphHigh = PicBox.ClientRectangle.Height
         End If
@@ -530,7 +530,7 @@ Partial Friend Class F1
                 Xmax = Xmax + 1
                 X2 = CInt(Xx)
                 Y2 = CInt(Hgt * (1 - Math.Sin(Xmax * Arad)))
-                GrandPa.DrawLine(Pen, X1, Y1, X2, Y2)
+                Gfx.DrawLine(Pen, X1, Y1, X2, Y2)
                 X1 = X2
                 Y1 = Y2
                 ' WaveX(Cntr, n) must be ascending step indices. Each match stores the angle step
@@ -561,7 +561,7 @@ Partial Friend Class F1
                 Xmax = Xmax + 1
                 X2 = CInt(Xx)
                 Y2 = CInt(Hgt * (1 - Math.Sin(Xmax * Arad)))
-                GrandPa.DrawLine(Pen, X1, Y1, X2, Y2)
+                Gfx.DrawLine(Pen, X1, Y1, X2, Y2)
                 X1 = X2
                 Y1 = Y2
             Next Cntr2
@@ -580,7 +580,7 @@ Partial Friend Class F1
             Wy = CInt(Hgt * (1 - Math.Sin(WaveY(Cntr, 0) * Arad)))
             Wy2 = CInt(Hgt * (1 - Math.Sin(WaveY(Cntr, 2) * Arad))) - Wy
 
-            GrandPa.DrawRectangle(Pen, Xstp, Wy, Xend, Wy2)
+            Gfx.DrawRectangle(Pen, Xstp, Wy, Xend, Wy2)
 
             '* Redraw Cursor lines over top of Overlapped Waveforms
             Wx1 = CInt(WaveX(Cntr, 1) * Ss)
@@ -589,15 +589,15 @@ Partial Friend Class F1
             Wy2 = CInt(Hgt * (1 - Math.Sin(WaveY(Cntr, 2) * Arad)))
             ' This frame runs from Wx1 up to the top, across to Wx3, down to the bottom and back
             ' to Wx1. It leaves the side between Wy and Wy2 open where the waveform passes.
-            GrandPa.DrawLine(Pen, Wx1, Wy, Wx1, Low)
-            GrandPa.DrawLine(Pen, Wx1, Low, Wx3, Low)
-            GrandPa.DrawLine(Pen, Wx3, Low, Wx3, Wymax)
-            GrandPa.DrawLine(Pen, Wx3, Wymax, Wx1, Wymax)
-            GrandPa.DrawLine(Pen, Wx1, Wymax, Wx1, Wy2)
+            Gfx.DrawLine(Pen, Wx1, Wy, Wx1, Low)
+            Gfx.DrawLine(Pen, Wx1, Low, Wx3, Low)
+            Gfx.DrawLine(Pen, Wx3, Low, Wx3, Wymax)
+            Gfx.DrawLine(Pen, Wx3, Wymax, Wx1, Wymax)
+            Gfx.DrawLine(Pen, Wx1, Wymax, Wx1, Wy2)
         Next Cntr
 
         Pen.Dispose()
-        GrandPa = Nothing
+        Gfx = Nothing
 
     End Sub
     Public Sub MnScon_Show()

@@ -148,18 +148,18 @@ Select Case cStep
             D3 = ((DatAddr.AH - BOTDAT) * 256 + DatAddr.AL) \ 2
             D1 = 8
             Do
-                Dim Yay2 As Integer
+                Dim Sample As Integer
                 ' Each reply carries 16 big-endian 16-bit words in RecBin(8) to RecBin(39).
-                Yay2 = RecBin(D1) * 256 + RecBin(D1 + 1)
+                Sample = RecBin(D1) * 256 + RecBin(D1 + 1)
 
                 ' Zero and values above 65472 are replaced by midscale, which maps to 0 below.
-                If Yay2 < 1 Or Yay2 > 65472 Then
-                    Yay2 = 32768
+                If Sample < 1 Or Sample > 65472 Then
+                    Sample = 32768
                 End If
                 ' Keeps the top 10 bits, centred on zero: 32768 gives 0, 49152 gives 256, 65472
                 ' gives 511, 1 gives -512.
-                Yay2 = Yay2 \ 64 - 512
-                DataBuf(D3) = Yay2
+                Sample = Sample \ 64 - 512
+                DataBuf(D3) = Sample
                 D3 += 1
                 D1 += 2
             Loop While D1 <= 39
@@ -796,21 +796,21 @@ Public Sub SendD6(ByRef ComW As SerialPort, ByVal dLen As Integer, ByVal dHi As 
     SendBoot(ComW, 82, bx, 6, dNS)
 End Sub
 
-Public AHX As Boolean = True
+Public ParmSendIdle As Boolean = True
 Public Sub SendParameters(ByRef ComW As SerialPort)
     Dim D1 As Integer
     If SendBusy() Then Exit Sub
     If Ser1en = 0 Then Exit Sub
-    ' AHX keeps a second call from starting while this one runs.
-    If Not AHX Then Exit Sub
-    AHX = False
+    ' ParmSendIdle keeps a second call from starting while this one runs.
+    If Not ParmSendIdle Then Exit Sub
+    ParmSendIdle = False
     SendLock(True, "")
     For D1 = 0 To 21
         ' Sent from a copy because step 220 patches the address byte of Dev_Temp.
         Dev_Temp(D1) = DevData(D1)
     Next
     SendB3(ComW, 83, Dev_Temp, 220)
-    AHX = True
+    ParmSendIdle = True
 End Sub
 Public Sub SetBaud(ByRef ComW As SerialPort, ByRef S1 As String)
     Dim MI As ToolStripMenuItem
