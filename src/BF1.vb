@@ -204,23 +204,23 @@ Module BF1
         ' ErrorExit shows this label if the field is malformed. The caller's label is put back on
         ' success.
         P1.InpRef = "Invalid String"
-        I1 = CInt(InStr(P1.InpPos, P1.InpStr, DQ) + 1)
+        I1 = InStr(P1.InpPos, P1.InpStr, DQ) + 1
         ' No quote from InpPos onward, so the field runs to the next comma. The appended comma
         ' lets the end of the line count as one.
         If I1 = 1 Then
             'no quote marks, so fall back on comma marks
             I1 = P1.InpPos
-            I2 = CInt(InStr(I1, P1.InpStr & COMMA, COMMA) - I1)
+            I2 = InStr(I1, P1.InpStr & COMMA, COMMA) - I1
         Else
             'gotta close the quotes
-            I2 = CInt(InStr(I1, P1.InpStr, DQ) - I1)
+            I2 = InStr(I1, P1.InpStr, DQ) - I1
         End If
         ' A missing closing quote leaves I2 negative: the error is shown and the field is empty.
         If I2 < 0 Then ErrorExit(P1) : Return xNULL
         Z4 = Mid(P1.InpStr, I1, I2)
         ' InpPos now sits on the closing quote or comma. LineVal is called only to step past the
         ' next comma, and its number is discarded.
-        P1.InpPos = CInt(I1 + I2)
+        P1.InpPos = I1 + I2
         I1 = LineVal(P1)
         P1.InpRef = Zinp
         Return Z4
@@ -232,7 +232,7 @@ Module BF1
         ' Val stops at the first character that is not part of a number, so "12,5" gives 12. No
         ' number at all gives 0.
         J5 = CInt(Val(Mid(P1.InpStr, P1.InpPos)))
-        P1.InpPos = CInt(InStr(P1.InpPos, P1.InpStr, COMMA) + 1)
+        P1.InpPos = InStr(P1.InpPos, P1.InpStr, COMMA) + 1
         ' No comma remains. 200 marks the line as used up: on lines shorter than that, Mid and
         ' InStr yield "" and 0, so later fields read as empty or 0.
         If P1.InpPos = 1 Then P1.InpPos = 200

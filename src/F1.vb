@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Partial Friend Class F1
     Inherits System.Windows.Forms.Form
     Public Delegate Sub Action_Del(ByRef ComW As System.IO.Ports.SerialPort, ByRef cStep As Integer, ByVal ResFlag As Boolean)
@@ -76,7 +75,7 @@ Partial Friend Class F1
                 Tmr_STO.Interval = L1
             End If
         Catch excpt As System.IO.IOException
-            ser1en = Serial_OpenPort(ComW, 0, CurBaud)
+            Ser1en = Serial_OpenPort(ComW, 0, CurBaud)
         End Try
         ' The timeout timer starts even when the port is closed or the write threw.
         Tmr_STO.Enabled = True
@@ -254,7 +253,6 @@ Partial Friend Class F1
             Y1 = Y2
         Next Cntr
         Pen.Dispose()
-        Gfx = Nothing
 
     End Sub
     Private Sub GraphBoxPW_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles _
@@ -346,7 +344,6 @@ Partial Friend Class F1
         Next Cntr
 
         Pen.Dispose()
-        Gfx = Nothing
 
     End Sub
     Public Sub InfoBox_Set(ByRef S1 As String)
@@ -597,7 +594,6 @@ Partial Friend Class F1
         Next Cntr
 
         Pen.Dispose()
-        Gfx = Nothing
 
     End Sub
     Public Sub MnScon_Show()

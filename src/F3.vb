@@ -14,9 +14,7 @@ Friend Class F3
     End Sub
     Private Sub DevCmd2_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles DevCmd_2.Click
 
-        With F1
-            ReadCtrl(.ComX)
-        End With
+        ReadCtrl(F1.ComX)
     End Sub
 
     Public Sub Show_DeviceData(ByRef Buts As Boolean)
@@ -101,16 +99,11 @@ Friend Class F3
     End Sub
 
     Private Sub F3_FormClosing(ByVal Sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim Cancel As Boolean = e.Cancel
-        Dim UnloadMode As CloseReason = e.CloseReason
-
         ' A user close only hides the form so it can be shown again.
-        If UnloadMode = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing Then
             Me.Visible = False
-            Cancel = True
+            e.Cancel = True
         End If
-
-        e.Cancel = Cancel
     End Sub
 
     Private Sub DevText_TextChanged(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles DevText.TextChanged

@@ -29,13 +29,10 @@ Public Class F4
     '
     Private Sub F4_FormClosing(ByVal Sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Only a user close is turned into a hide. Other close reasons still close the form.
-        Dim Cancel As Boolean = e.Cancel
-        Dim ReasonToClose As System.Windows.Forms.CloseReason = e.CloseReason
-        If ReasonToClose = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing Then
             Me.Visible = False
-            Cancel = True
+            e.Cancel = True
         End If
-        e.Cancel = Cancel
     End Sub
     '
     Private Sub F4_Load(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

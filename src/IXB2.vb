@@ -1014,8 +1014,8 @@ Public Module IXB2
         ClearROM()
 
         F1.Tmr_Tic.Enabled = True
-        Dim AV As Integer = 0 : ActValue(AI_C).Adelay = AV
-        ActValue(AI_S).Adelay = AV : ActValue(AI_R).Adelay = AV
+        ActValue(AI_C).Adelay = 0
+        ActValue(AI_S).Adelay = 0 : ActValue(AI_R).Adelay = 0
         BF1.ShowBusy(False)
 
     End Sub
@@ -1148,7 +1148,7 @@ Public Module IXB2
                 Return CurPort
             End If
 
-            CurPort = False : BF1.ShowBusy(True)
+            CurPort = 0 : BF1.ShowBusy(True)
             ActValue(AI_C).Acolor = Color.Gray : ActValue(AI_C).Adelay = 0
             ActValue(AI_R).Adelay = 1 : ActValue(AI_S).Adelay = 1
 

@@ -321,7 +321,7 @@ Select Case cStep
                 Ss1 = "Load-Break Parameter adjustment not supported"
             End If
         Else
-            Ss1 = ZCB1.RERR1
+            Ss1 = RERR1
         End If
         SendLock(False, Ss1)
     Case 220
@@ -346,7 +346,7 @@ Select Case cStep
         If ResFlag Then
             WriteLog()
             UPS.SS = "Device Parameter update successful"
-        Else : UPS.SS = ZCB1.RERR1
+        Else : UPS.SS = RERR1
         End If
         Action_True(ComW, 297)
     Case 269
@@ -383,27 +383,22 @@ End Select
 End Sub
 
 Public Sub Action_Time(ByRef ComW As SerialPort)
-    Dim Next182 As Boolean
-    Dim Dby(5) As Byte
     Do Until ActQget = ActQput
         Select Case ActQueue(ActQget)
         Case "g" ' DOWNLOAD via COMM
             DownloadEnable(True)
-            Next182 = True
-            If Next182 Then
-                UsrAbort = False
-                NewPage = False
-                With DatAddr
-                    ' Block 0 sits at BOTDAT:0, i.e. &HE00300, and maps to DataBuf word 0.
-                    .AH = BOTDAT
-                    .AL = 0
-                End With
-                DatNum = 0
-                CurMode = 1
-                ShowBusy(True)
-                InfoMsg("Fetching Data Block #0")
-                SendD6(ComW, 32, DatAddr.AH, DatAddr.AL, 206)
-            End If
+            UsrAbort = False
+            NewPage = False
+            With DatAddr
+                ' Block 0 sits at BOTDAT:0, i.e. &HE00300, and maps to DataBuf word 0.
+                .AH = BOTDAT
+                .AL = 0
+            End With
+            DatNum = 0
+            CurMode = 1
+            ShowBusy(True)
+            InfoMsg("Fetching Data Block #0")
+            SendD6(ComW, 32, DatAddr.AH, DatAddr.AL, 206)
 
             '-----------------|  Read file
         Case "f"
@@ -497,9 +492,7 @@ End Function
 ''' 0.777, sample 64 gives 100 - 49.7, so row 50.
 ''' </summary>
 Public Function Dscale(ByVal Dval As Integer) As Integer
-    Static DdDdd As Double
-    DdDdd = (Dval - DataOffset) * DataScale
-    Return CInt(DataCenter - DdDdd)
+    Return CInt(DataCenter - (Dval - DataOffset) * DataScale)
 End Function
 
 Public Sub ErrorMsg(ByRef S1 As String)
@@ -681,7 +674,7 @@ Public Sub LoadArrays(ByRef Fx As Form, ByRef ComW As SerialPort)
             UPI.FileName = "" : UPI.LineNum = 0
 
 
-            FN2 = (My.Computer.FileSystem.OpenTextFileWriter(FN1, False, System.Text.Encoding.ASCII))
+            FN2 = My.Computer.FileSystem.OpenTextFileWriter(FN1, False, System.Text.Encoding.ASCII)
             FN2.WriteLine("x")
             FN2.Close()
             WriteCFG()
@@ -739,9 +732,8 @@ Public Sub ParseModel()
     DevModelS = ""
     D2 = 6
     For D1 = 8 To 11
-        Dim Dtmp As Integer = RecBin(D1)
-        DevModelB(D2) = CByte(Dtmp)
-        DevModelS &= Hex8(Dtmp)
+        DevModelB(D2) = RecBin(D1)
+        DevModelS &= Hex8(RecBin(D1))
         D2 += 1
     Next D1
 End Sub
@@ -751,7 +743,7 @@ Public Sub ReadCtrl(ByRef ComW As SerialPort)
     CurFile = ""
     GotData = True
     InfoMsg("Fetching A/D values")
-    SendD6(ComW, 8, ZCB1.BOTRAM, 48, 207)
+    SendD6(ComW, 8, BOTRAM, 48, 207)
 End Sub
 
 Public Sub ScanPorts()
@@ -790,7 +782,7 @@ End Sub
 Public Sub SendD6(ByRef ComW As SerialPort, ByVal dLen As Integer, ByVal dHi As Integer, ByVal dLo As Integer, ByVal dNS As Integer)
     Dim bx(6) As Byte
     Dim H1 As Integer, H2 As Integer
-    H1 = dHi \ ZCB1.BOTMEM
+    H1 = dHi \ BOTMEM
     H2 = (dHi And &HFF00) \ &H100
     bx(0) = 5 : bx(1) = CByte(dLen) : bx(2) = CByte(H1) : bx(3) = CByte(H2) : bx(4) = CByte(dHi And &HFF) : bx(5) = CByte(dLo)
     SendBoot(ComW, 82, bx, 6, dNS)
@@ -973,7 +965,6 @@ Public Sub Wave_Write(ByRef S1 As String)
     If CurFile = "" Then Exit Sub
 
     FX = FreeFile()
-    Lx4 = "" & vbTab & "= "
     Ss1 = F01.Text
     D1 = InStr(Ss1, "  rev") + 1
     ' The header's first field is "ZCwave" plus the " rev ..." part of the window title; Wave_Read
@@ -1024,7 +1015,7 @@ Public Sub WriteCFG()
         Exit Sub ' Don't write, this file should not be write protected
     End If
     FN2 = FreeFile()
-    Fst = "" & vbTab & "= "
+    Fst = vbTab & "= "
     FileOpen(FN2, FN1, OpenMode.Output)
     ' Key names must keep the first four letters looked up in LoadArrays (anim, port, r_pa, wind,
     ' wsta).
@@ -1043,7 +1034,7 @@ Public Sub WriteLog()
     ' model, then the 16 parameter bytes in hex separated by "|".
     NewFile = IconName & "dat"
     Dim Fxx As New FileInfo(NewFile)
-    Dim FN2 As StreamWriter = (My.Computer.FileSystem.OpenTextFileWriter(NewFile, True, System.Text.Encoding.ASCII))
+    Dim FN2 As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(NewFile, True, System.Text.Encoding.ASCII)
     Ss1 = """" & StatDat(1) & ""","
     Ss1 &= """" & DevModelS & """,""" 
     For D1 = 6 To 21
