@@ -171,7 +171,7 @@ Public Module IXB2
 
         Select Case cStep
 
-            Case 300 : : :       'Get Data from Device
+            Case 300       'Get Data from Device
                 RecTTY = False
                 ' StatLbl(0) is cleared after every upload, so the identity is read only then or
                 ' when it has never been read.
@@ -183,7 +183,7 @@ Public Module IXB2
                 Action_False(ComW, cNext)
                 Exit Sub
 
-            Case 301 : : :
+            Case 301
                 If Not ResFlag Then
                     Action_False(ComW, cNext)
                     ActValue(AI_C).Acolor = Color.Red
@@ -229,7 +229,7 @@ Public Module IXB2
                 SendD3(ComW, 4, DevHdr.TopBoot, 0, 302)
                 Exit Sub
 
-            Case 302 : : :
+            Case 302
                 If ResFlag Then
                     AB = RecBin(8)
                     AE = RecBin(9)
@@ -246,7 +246,7 @@ Public Module IXB2
                 ZCB1.Action_Main(ComW, cNext, ResFlag)
                 Exit Sub
 
-            Case 310 : : :
+            Case 310
                 ' Up to ActCount attempts (20 from StopMainline). Step 312 clears ActCount on
                 ' success, and a failed reply is retried while the count runs down.
                 If ActCount > 0 And Not UsrAbort Then
@@ -264,7 +264,7 @@ Public Module IXB2
                 ZCB1.Action_Main(ComW, Stop_Next, ResFlag)
                 Exit Sub
 
-            Case 311 : : :
+            Case 311
                 If ResFlag Then
                     ' Get2 reads 2 bytes from page &HE0 offset 0. This writes the second of them
                     ' (offset 1) back with bit 7 set.
@@ -281,12 +281,12 @@ Public Module IXB2
                 End If
                 Exit Sub
 
-            Case 312 : : :
+            Case 312
                 If ResFlag Then ActCount = 0
                 Action_Comm(ComW, 310, ResFlag, 0)
                 Exit Sub
 
-            Case 320 : : :
+            Case 320
                 If UsrAbort Then
                     Action_Comm(ComW, 321, False, 0)
                     Exit Sub
@@ -300,7 +300,7 @@ Public Module IXB2
                 Action_Comm(ComW, 321, ResFlag, 0)
                 Exit Sub
 
-            Case 321 : : :
+            Case 321
                 ' An ErrorCount above 10 ends the polling.
                 If UsrAbort Or ErrorCount > 10 Then ActCount = 0
                 If ActCount > 0 Then
@@ -316,7 +316,7 @@ Public Module IXB2
                 ZCB1.Action_Main(ComW, Reset_Next, ResFlag)
                 Exit Sub
 
-            Case 322 : : :
+            Case 322
                 If ResFlag Then
                     ' Polling continues while replies arrive inside the window. The first reply
                     ' after it ends the wait.
@@ -327,13 +327,13 @@ Public Module IXB2
                 End If
                 Exit Sub
 
-            Case 340 : : :
+            Case 340
                 If Ser1en < 1 Then
 
                 End If
                 Exit Sub
 
-            Case 350 : : ' Check Descriptor Block
+            Case 350 ' Check Descriptor Block
                 UpStat = "Descriptor Block not found"
                 If DevHdr.DBlock = 0 Then
                     Act_UpLoad_Kill(ComW)
@@ -342,7 +342,7 @@ Public Module IXB2
                 StopMainline(ComW, 352)
                 Exit Sub
 
-            Case 352 : : ' Verify AutoU Block (Bootstrap Count)
+            Case 352 ' Verify AutoU Block (Bootstrap Count)
 
                 If Not ResFlag Then
                     Act_UpLoad_Kill(ComW)
@@ -424,7 +424,7 @@ Public Module IXB2
                 Action_Comm(ComW, AV, True, 0)
                 Exit Sub
 
-            Case 354 : : ' Verify OS
+            Case 354 ' Verify OS
                 If UsrAbort Then
                     Act_UpLoad_Kill(ComW)
                     Exit Sub
@@ -440,7 +440,7 @@ Public Module IXB2
                 SendD3(ComW, 32, UPS.AH, UPS.AL, 356)
                 Exit Sub
 
-            Case 356 : : '  Verify OS
+            Case 356 '  Verify OS
                 If ResFlag Then
                     CT2 = Opts(Mn_Vfy)
                     AV = DevHdr.DBlock
@@ -481,7 +481,7 @@ Public Module IXB2
                 Action_Comm(ComW, 354, True, 0)
                 Exit Sub
 
-            Case 358 : : ' Verify Bootstrap Count
+            Case 358 ' Verify Bootstrap Count
                 cChr = 40
                 If UPS.BP Then cChr = UPS.EM
 
@@ -548,7 +548,7 @@ Public Module IXB2
                 End If
                 Exit Sub
 
-            Case 360 : : ' Read SerNum data 
+            Case 360 ' Read SerNum data 
                 UpStat = "Device Read Error"
                 If Not ResFlag Then
                     Act_UpLoad_Kill(ComW)
@@ -577,7 +577,7 @@ Public Module IXB2
                 SendB3(ComW, 83, CRC_Out, 362)
                 Exit Sub
 
-            Case 362 : : ' Write Serial Number
+            Case 362 ' Write Serial Number
                 If Not ResFlag Then
                     Act_UpLoad_Kill(ComW)
                     Exit Sub
@@ -588,7 +588,7 @@ Public Module IXB2
                 SendReset(ComW, UPS.SS, 364)
                 Exit Sub
 
-            Case 364 : : ' Reset before upload
+            Case 364 ' Reset before upload
                 If Not ResFlag Then
                     Act_UpLoad_Kill(ComW)
                     Exit Sub
@@ -609,7 +609,7 @@ Public Module IXB2
                 Action_Comm(ComW, 366, True, 0)
                 Exit Sub
 
-            Case 366 : : '  Read next UpLoad Line
+            Case 366 '  Read next UpLoad Line
                 Do While Not UPS.FE
                     If UsrAbort Then
                         Act_UpLoad_Kill(ComW)
@@ -693,9 +693,9 @@ Public Module IXB2
                                     If UPS.FS.Read(New Byte(cLen) {}, 1, cLen) = cLen _
                                         Then UPS.FP = UPS.FP + cLen Else UPS.FE = True
                                 End If
-                            Case 1 : : :      ' End Of File
+                            Case 1      ' End Of File
                                 UPS.FE = True
-                            Case 4 : : :        ' Set High Address
+                            Case 4        ' Set High Address
                                 UPS.AH = UpConv(4) * 256
                         End Select
                     End If
@@ -748,7 +748,7 @@ Public Module IXB2
                 Action_Comm(ComW, 366, True, 0)
                 Exit Sub
 
-            Case 374 : : ' Update Checksum with Reset
+            Case 374 ' Update Checksum with Reset
                 If Not ResFlag Then
                     Act_UpLoad_Kill(ComW)
                     Exit Sub
